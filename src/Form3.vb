@@ -1068,6 +1068,123 @@ L6:
     End Function
 
     ''' <summary>
+    ''' 3波を1ページ: one sheet, 測定表, with the channels that DB精査 left.
+    ''' </summary>
+    Private Sub ExcelMake1頁()
+        ExcelMake("測定表")
+    End Sub
+
+    ''' <summary>
+    ''' バンド別にシート: a sheet for each of UHF, BS and 110°CS that has rows.
+    ''' </summary>
+    Private Sub ExcelMake3波()
+        ExcelMake("UHF", "BS", "110°CS")
+    End Sub
+
+    ''' <summary>
+    ''' すべてを1シート: one sheet, 測定表, with every band read.
+    ''' </summary>
+    Private Sub ExcelMakeALL1頁()
+        ExcelMake("測定表")
+    End Sub
+
+    ''' <summary>
+    ''' Makes a workbook with a sheet for each name that has rows in 測定データ, and shows it. 測定表
+    ''' takes every row. A band name takes that band's rows, and 110°CS takes N-SAT110's too, as the
+    ''' CS picker does. With no row at all, no workbook is made.
+    ''' </summary>
+    Private Sub ExcelMake(ByVal ParamArray sシート名() As String)
+        Dim mシート As New List(Of String)
+        Dim mデータ As New List(Of DataTable)
+        For Each sシート As String In sシート名
+            Dim mDT As New DataTable
+            Using dbcomm As New System.Data.OleDb.OleDbCommand
+                dbcomm.Connection = Me.oConn
+                dbcomm.CommandText = "SELECT * FROM 測定データ ORDER BY ID"
+                If sシート <> "測定表" Then
+                    dbcomm.CommandText = "SELECT * FROM 測定データ WHERE バンド = ? OR バンド = ? ORDER BY ID"
+                    dbcomm.Parameters.AddWithValue("?", sシート)
+                    dbcomm.Parameters.AddWithValue("?", If(sシート = "110°CS", "N-SAT110", sシート))
+                End If
+                Using dbApt As New System.Data.OleDb.OleDbDataAdapter
+                    dbApt.SelectCommand = dbcomm
+                    dbApt.Fill(mDT)
+                End Using
+            End Using
+            If mDT.Rows.Count > 0 Then
+                mシート.Add(sシート)
+                mデータ.Add(mDT)
+            End If
+        Next
+        If mシート.Count = 0 Then
+            MsgBox("集計可能なデータがありませんでした。", , "集計結果")
+            Exit Sub
+        End If
+
+        Me.Label待機.Text = "Excelファイル作成中。しばらくお待ちください。"
+        Me.Label待機.Visible = True
+        Me.Refresh()
+        xlApp = New Excel.Application
+        xlApp.SheetsInNewWorkbook = mシート.Count
+        xlBooks = xlApp.Workbooks
+        xlBook = xlBooks.Add
+        xlSheets = xlBook.Worksheets
+        For i As Integer = 0 To mシート.Count - 1
+            xlSheet測定表 = xlSheets(i + 1)
+            xlSheet測定表.Name = mシート(i)
+            ExcelSheetSet(xlSheet測定表, mデータ(i))
+            MRComObject(xlSheet測定表)
+        Next
+        Me.Label待機.Visible = False
+        xlApp.Visible = True
+        MRComObject(xlSheets)
+        MRComObject(xlBook)
+        MRComObject(xlBooks)
+        MRComObject(xlApp)
+        ProcessCheck()
+    End Sub
+
+    ''' <summary>
+    ''' Writes rows of 測定データ to one sheet. Row 1 heads each channel's block with band and channel,
+    ''' row 2 names the items. From row 3 each measurement, a distinct ファイル名 and 測定時刻 in
+    ''' reading order, has a row with its 測定時刻 and file name in columns 1 and 2. The blocks
+    ''' follow from column 3, channels in バンドsort then チャンネルsort order, i項目数 columns each, or
+    ''' レベル alone when Check端子電圧 is ticked.
+    ''' </summary>
+    Private Sub ExcelSheetSet(ByVal XlSheet As Excel.Worksheet, ByVal mDT As DataTable)
+        Dim s項目() As String = {"周波数", "放送局名", "レベル", "MER", "BER"}
+        Dim i列数 As Integer = i項目数
+        If Me.Check端子電圧.Checked = True Then
+            s項目 = {"レベル"}
+            i列数 = 1
+        End If
+        Dim m列 As New Dictionary(Of String, Integer)
+        Dim m行 As New Dictionary(Of String, Integer)
+        ExcelValueSet(XlSheet, "2,1", "測定時刻")
+        ExcelValueSet(XlSheet, "2,2", "ファイル名")
+        Dim mCh As DataTable = New DataView(mDT, "", "バンドsort, チャンネルsort", DataViewRowState.CurrentRows).ToTable(True, "バンド", "チャンネル")
+        For Each mRow As DataRow In mCh.Rows
+            Dim iCol As Integer = 3 + m列.Count * i列数
+            m列.Add(mRow("バンド") & "_" & mRow("チャンネル"), iCol)
+            ExcelValueSet(XlSheet, "1," & iCol, mRow("バンド") & " " & mRow("チャンネル"))
+            For i As Integer = 0 To i列数 - 1
+                ExcelValueSet(XlSheet, "2," & iCol + i, s項目(i))
+            Next
+        Next
+        For Each mRow As DataRow In mDT.Rows
+            Dim s測定 As String = mRow("ファイル名") & vbTab & mRow("測定時刻")
+            If m行.ContainsKey(s測定) = False Then
+                m行.Add(s測定, 3 + m行.Count)
+                ExcelValueSet(XlSheet, m行(s測定) & ",1", mRow("測定時刻").ToString)
+                ExcelValueSet(XlSheet, m行(s測定) & ",2", Path.GetFileName(mRow("ファイル名")))
+            End If
+            For i As Integer = 0 To i列数 - 1
+                ExcelValueSet(XlSheet, m行(s測定) & "," & m列(mRow("バンド") & "_" & mRow("チャンネル")) + i, mRow(s項目(i)).ToString)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Rng is either an A1 address such as "B3" or "row,col" such as "5,3", which writes to
     ''' Cells(5, 3), that is C5. Val reads the leading number, so non-numeric parts give 0. A column
     ''' above 256 skips the write silently. The Range is released right after the write.
