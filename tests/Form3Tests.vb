@@ -83,4 +83,45 @@ Public Class Form3Tests
         Assert.Equal({"CSVファイルが見つかりませんでした。"}, Messages)
         Assert.Empty(Sheets)
     End Sub
+
+    <Fact>
+    Public Sub ページの上限を超えるバンドだけピッカーが開き_選ばなかったチャンネルと他のバンドを除く()
+        Dim sFolder As String = CsvFolder(LCV3多チャンネル("2024/01/01 10:00", Channels("UHF", 13, 26).Concat(Channels("BS", 1, 7, 2)).
+                                                         Concat(Channels("110°CS", 2, 4, 2)).Concat({"VHF,1,50,20,0"}).ToArray()))
+        Dim mOpened As New List(Of String)
+        Dim bUHF上限 As Boolean
+        読込(sFolder, Sub(mForm)
+                          mOpened.Add(mForm.Name)
+                          If mForm.Name = "FormUHFch" Then
+                              Tick(mForm, String.Join(",", Enumerable.Range(13, 12)))
+                              bUHF上限 = Not mForm.Controls("CheckBox25").Enabled
+                          End If
+                          Pickers("FormUHFch", "13", "FormBSch", "1,3,5")(mForm)
+                      End Sub)
+
+        Assert.Equal({"FormUHFch", "FormBSch"}, mOpened)
+        Assert.True(bUHF上限)
+        Assert.Equal(Enumerable.Range(13, 12).Select(Function(i) "UHF " & i).Concat({"BS 1", "BS 3", "BS 5", "110°CS 2", "110°CS 4"}),
+                     測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+    End Sub
+
+    <Fact>
+    Public Sub 後のピッカーで戻ると前のピッカーが選んだままで開き直す()
+        Dim sFolder As String = CsvFolder(LCV3多チャンネル("2024/01/01 10:00", Channels("UHF", 13, 26).Concat(Channels("BS", 1, 7, 2)).ToArray()))
+        Dim mOpened As New List(Of String)
+        読込(sFolder, Sub(mForm)
+                          mOpened.Add(mForm.Name)
+                          If mOpened.Count = 1 Then
+                              Tick(mForm, "13,20")
+                          End If
+                          If mOpened.Count = 2 Then
+                              CType(mForm.Controls("ButtonBack"), Button).PerformClick()
+                          Else
+                              Pickers("FormUHFch", "13", "FormBSch", "7")(mForm)
+                          End If
+                      End Sub)
+
+        Assert.Equal({"FormUHFch", "FormBSch", "FormUHFch", "FormBSch"}, mOpened)
+        Assert.Equal({"UHF 13", "UHF 20", "BS 7"}, 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+    End Sub
 End Class

@@ -137,12 +137,16 @@ Public MustInherit Class ProgramTest
     ''' </summary>
     Protected Shared Function Pickers(ByVal ParamArray nameAndTicks() As String) As Action(Of Form)
         Return Sub(mForm)
-                   For Each sCh As String In nameAndTicks(Array.IndexOf(nameAndTicks, mForm.Name) + 1).Split(","c)
-                       CType(mForm.Controls("CheckBox" & sCh), CheckBox).Checked = True
-                   Next
+                   Tick(mForm, nameAndTicks(Array.IndexOf(nameAndTicks, mForm.Name) + 1))
                    CType(mForm.Controls("ButtonNext"), Button).PerformClick()
                End Sub
     End Function
+
+    Protected Shared Sub Tick(ByVal mForm As Form, ByVal sChannels As String)
+        For Each sCh As String In sChannels.Split(","c)
+            CType(mForm.Controls("CheckBox" & sCh), CheckBox).Checked = True
+        Next
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         WindowsApplication2.My.MyProject.Forms.Form3 = Nothing
