@@ -1348,7 +1348,9 @@ L6:
         Dim files As Object = e.Data.GetData(DataFormats.FileDrop)
         ' Only the first dropped item is used, and it is searched as a folder.
         mDir = files(0)
+        DB初期化()
         File処理(mDir)
+        Me.oConn.Close()
     End Sub
 
     Private Sub Form3_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter

@@ -124,4 +124,15 @@ Public Class Form3Tests
         Assert.Equal({"FormUHFch", "FormBSch", "FormUHFch", "FormBSch"}, mOpened)
         Assert.Equal({"UHF 13", "UHF 20", "BS 7"}, 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
     End Sub
+
+    <Fact>
+    Public Sub フォルダを落とすとボタンと同じく読んで書く()
+        主画面.RadioButtonAll1頁.Checked = True
+        Dim mDrop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {CsvFolder(LCV3多チャンネル("2024/01/01 10:00", "UHF,13,61.1,30.1,0"))}),
+                                       0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        Run(Sub() GetType(WindowsApplication2.Form3).GetMethod("Form3_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                      Invoke(主画面, {主画面, mDrop}))
+
+        Assert.Equal("2024/01/01 10:00|0.csv|0||61.1|30.1|0", String.Join("|", Sheets("測定表")(2)))
+    End Sub
 End Class
