@@ -4,6 +4,8 @@
 ' program sends runs as Access runs it: "DELETE * FROM", LIKE with Access's wildcards, and
 ' ALTER TABLE ... ALTER COLUMN.
 Imports System.Text.RegularExpressions
+Imports Microsoft.VisualBasic
+Imports Microsoft.VisualBasic.CompilerServices
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -12,7 +14,6 @@ Namespace Global.System.Data.OleDb
     End Enum
 
     Public Class OleDbConnection
-        Inherits ComponentModel.Component
         Friend ReadOnly Sqlite As SqliteConnection
 
         Shared Sub New()
@@ -135,7 +136,8 @@ Namespace Global.System.Data.OleDb
         Inherits SqliteFunction
 
         Public Overrides Function Invoke(ByVal args() As Object) As Object
-            Return If(Global.Microsoft.VisualBasic.CompilerServices.LikeOperator.LikeString(Convert.ToString(args(1)), Convert.ToString(args(0)), Global.Microsoft.VisualBasic.CompareMethod.Text), 1, 0)
+            Dim bLike As Boolean = LikeOperator.LikeString(Convert.ToString(args(1)), Convert.ToString(args(0)), CompareMethod.Text)
+            Return If(bLike, 1, 0)
         End Function
     End Class
 End Namespace
