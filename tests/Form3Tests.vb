@@ -106,6 +106,19 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub N_SAT110のチャンネル数でもCSピッカーが開き_その選択がN_SAT110に効く()
+        Dim sFolder As String = CsvFolder(LCV3多チャンネル("2024/01/01 10:00", Channels("N-SAT110", 2, 8, 2).Concat({"UHF,13,60,30,0"}).ToArray()))
+        Dim mOpened As New List(Of String)
+        読込(sFolder, Sub(mForm)
+                          mOpened.Add(mForm.Name)
+                          Pickers("FormCSch", "2,6")(mForm)
+                      End Sub)
+
+        Assert.Equal({"FormCSch"}, mOpened)
+        Assert.Equal({"N-SAT110 2", "N-SAT110 6", "UHF 13"}, 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+    End Sub
+
+    <Fact>
     Public Sub 後のピッカーで戻ると前のピッカーが選んだままで開き直す()
         Dim sFolder As String = CsvFolder(LCV3多チャンネル("2024/01/01 10:00", Channels("UHF", 13, 26).Concat(Channels("BS", 1, 7, 2)).ToArray()))
         Dim mOpened As New List(Of String)
