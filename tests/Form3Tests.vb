@@ -16,7 +16,6 @@ Public Class Form3Tests
     <Fact>
     Public Sub 設定ファイルがなければ両方のフォルダで書き_キャンセルでは何も読まない()
         File.Delete(SettingsFile)
-        Dim sFolder As String = CsvFolder(LCV3多チャンネル("2024/01/01 10:00", "UHF,13,60,30,1E-08"))
         Run(Sub() 主画面.ButtonCSVread.PerformClick(), sFolderButton:="Cancel")
 
         Dim sTelvato As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato\"
@@ -102,7 +101,7 @@ Public Class Form3Tests
         Assert.Equal({"FormUHFch", "FormBSch"}, mOpened)
         Assert.True(bUHF上限)
         Assert.Equal(Enumerable.Range(13, 12).Select(Function(i) "UHF " & i).Concat({"BS 1", "BS 3", "BS 5", "110°CS 2", "110°CS 4"}),
-                     測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+                     バンドとチャンネル())
     End Sub
 
     <Fact>
@@ -115,7 +114,7 @@ Public Class Form3Tests
                       End Sub)
 
         Assert.Equal({"FormCSch"}, mOpened)
-        Assert.Equal({"N-SAT110 2", "N-SAT110 6", "UHF 13"}, 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+        Assert.Equal({"N-SAT110 2", "N-SAT110 6", "UHF 13"}, バンドとチャンネル())
     End Sub
 
     <Fact>
@@ -135,7 +134,7 @@ Public Class Form3Tests
                       End Sub)
 
         Assert.Equal({"FormUHFch", "FormBSch", "FormUHFch", "FormBSch"}, mOpened)
-        Assert.Equal({"UHF 13", "UHF 20", "BS 7"}, 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}"))
+        Assert.Equal({"UHF 13", "UHF 20", "BS 7"}, バンドとチャンネル())
     End Sub
 
     <Fact>

@@ -101,6 +101,13 @@ Public MustInherit Class ProgramTest
     End Function
 
     ''' <summary>
+    ''' "band channel" of each row of 測定データ, in reading order.
+    ''' </summary>
+    Protected Shared Function バンドとチャンネル() As IEnumerable(Of String)
+        Return 測定データ().Rows.Cast(Of DataRow).Select(Function(r) $"{r("バンド")} {r("チャンネル")}")
+    End Function
+
+    ''' <summary>
     ''' A new folder holding the given CSV files, 0.csv, 1.csv ..., in Shift-JIS as the meters save
     ''' them, each written a minute after the one before.
     ''' </summary>
