@@ -454,7 +454,7 @@ Public Class Form3
                 Do Until sr.EndOfStream
                     sLine = sr.ReadLine.ToString
                     ' Only lines that begin with "Time" and have exactly 9 fields are stored.
-                    If sLine.IndexOf("Time", 0, 4) = 0 Then
+                    If sLine.StartsWith("Time") Then
                         mArray = Split(sLine, ",")
                         If UBound(mArray) = 8 Then
                             'データロガーデータをDBに追加（移植）

@@ -49,7 +49,7 @@ Public Class Form3Tests
             "2024/01/01 11:00,地デジ,UHF,13,63.0,33.0,0,473.14,NHK" & sロガー項目 & vbCrLf & "中断,11:01" & vbCrLf &
             "2024/01/01 11:10,BS,BS,1,71.0,16.0,0,1049.48,BS朝日" & sロガー項目,
             "Date,Time,Band,Ch,Level,MER,BER,Pol,Note" & vbCrLf & "Time,12:00:00,UHF,14,58.0,29.0,1E-07,H," & vbCrLf &
-            "Time,12:00:01,UHF" & vbCrLf & "Time,12:10:00,N-SAT110,2,66.0,12.0,0,R,",
+            "Time,12:00:01,UHF" & vbCrLf & vbCrLf & "Time,12:10:00,N-SAT110,2,66.0,12.0,0,R,",
             "日付,2024/01/01" & vbCrLf & "時刻,13:00:00" & vbCrLf & "機種,LCT5" & vbCrLf & "測定者,A" & vbCrLf &
             "測定放送,一括測定(UHF)" & vbCrLf & "測定点,1" & vbCrLf & "備考," & vbCrLf & "" & vbCrLf &
             "チャンネル,周波数(MHz),LEVEL(dBuV),MER(dB),BER" & vbCrLf & "16,491.14,59.5,31.0,0" & vbCrLf &
