@@ -165,7 +165,7 @@ Public Class Form3
             ' Channel pickers and filtering run only for the two three-band layouts; the
             ' all-in-one sheet keeps every band.
             If Me.RadioButton1頁.Checked = True Or Me.RadioButton3頁.Checked = True Then
-                DB精査()
+                If DB精査() = False Then Exit Sub
             End If
 
             If Me.RadioButton1頁.Checked = True Then
@@ -631,9 +631,10 @@ Public Class Form3
     ''' Builds a three-character flag string with one digit per band (UHF, BS, CS). A digit is 1
     ''' when that band has more distinct channels than fit on a page in the chosen layout. Example:
     ''' in the 1-page layout, 15 UHF, 2 BS and 5 110°CS channels give "101", so only the UHF and CS
-    ''' pickers are shown. Bands flagged 0 keep all their channels.
+    ''' pickers are shown. Bands flagged 0 keep all their channels. Returns False when the user
+    ''' cancels on the first picker.
     ''' </summary>
-    Private Sub DB精査()
+    Private Function DB精査() As Boolean
         Dim i1頁毎チャンネル数, i3頁毎チャンネル数, iCS頁毎チャンネル数 As Integer
         Dim sSeleted As String
         Dim sSeledted2 As String
@@ -676,12 +677,13 @@ Public Class Form3
             Case "100"
                 FormUHFch.ButtonNext.Text = "完了"
                 FormUHFch.ShowDialog()
-                ' A 戻る tag from the first form shown ends the selection. The connection is closed
-                ' first, then DB初期化 replaces the database, emptying all collected readings.
+                ' A 戻る tag from the first form shown cancels the run. The connection is closed
+                ' first, then DB初期化 replaces the database, emptying all collected readings, and
+                ' False tells File処理 to make no workbook.
                 If FormUHFch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
             Case "110"
                 FormUHFch.ButtonNext.Text = "次へ"
@@ -694,7 +696,7 @@ L1:
                 If FormUHFch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
                 FormBSch.ShowDialog()
                 If FormBSch.Tag = "戻る" Then
@@ -711,7 +713,7 @@ L3:
                 If FormUHFch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
 L4:
                 FormBSch.ShowDialog()
@@ -730,7 +732,7 @@ L4:
                 If FormBSch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
             Case "011"
                 FormBSch.ButtonBack.Text = "キャンセル"
@@ -741,7 +743,7 @@ L6:
                 If FormBSch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
                 FormCSch.ShowDialog()
                 If FormCSch.Tag = "戻る" Then
@@ -754,7 +756,7 @@ L6:
                 If FormCSch.Tag = "戻る" Then
                     Me.oConn.Close()
                     Call DB初期化()
-                    Exit Sub
+                    Return False
                 End If
             Case "101"
                 FormUHFch.ButtonNext.Text = "次へ"
@@ -764,7 +766,7 @@ L6:
                     If FormUHFch.Tag = "戻る" Then
                         Me.oConn.Close()
                         Call DB初期化()
-                        Exit Sub
+                        Return False
                     End If
                     FormCSch.ShowDialog()
                 Loop While FormCSch.Tag = "戻る"
@@ -1032,8 +1034,8 @@ L6:
         ' Rows of every other band, such as VHF, CATV or BSパススルー, are dropped in both page
         ' layouts.
         DBchDelete("NOT (バンド = 'UHF' OR バンド = 'BS' OR バンド = '110°CS' OR バンド = 'N-SAT110')")
-
-    End Sub
+        Return True
+    End Function
     Private Sub DBchDelete(s条件 As String)
         Dim dbcmd As System.Data.OleDb.OleDbCommand
         dbcmd = New System.Data.OleDb.OleDbCommand

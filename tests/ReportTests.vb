@@ -39,11 +39,12 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub ピッカーをキャンセルするとブックを作らずそう伝える()
+    Public Sub ピッカーをキャンセルするとブックを作らずに止める()
         読込(CsvFolder(LCV3多チャンネル("2024/01/01 10:00", Channels("UHF", 13, 25))),
              Sub(mForm) CType(mForm.Controls("ButtonBack"), Button).PerformClick())
 
         Assert.Empty(Sheets)
-        Assert.Equal({"集計可能なデータがありませんでした。"}, Messages)
+        Assert.Empty(Messages)
+        Assert.Equal(0, 測定データ().Rows.Count)
     End Sub
 End Class
