@@ -216,12 +216,14 @@ Public Class Form3
         For Each mFullPath As String In Directory.GetFiles(MyFolder)
             MyFile = mFullPath
             If Path.GetExtension(MyFile).ToLower <> ".csv" Then
-                dbcmd.Parameters.Clear()
-                dbcmd.CommandText = "SELECT * FROM CSVファイルリスト WHERE ファイル名 LIKE '" & Replace(Path.GetFileName(MyFile).ToString, "'", "''") & "*'"
-                myRows = dbcmd.ExecuteNonQuery
+                ' The image goes to the one CSV file of the same name in this folder. Through OLE DB,
+                ' LIKE takes the ANSI wildcard %.
+                SetParameters(dbcmd, Path.ChangeExtension(MyFile, "%"))
+                dbcmd.CommandText = "SELECT COUNT(*) FROM CSVファイルリスト WHERE ファイル名 LIKE ?"
+                myRows = dbcmd.ExecuteScalar
                 If myRows = 1 Then
                     dbcmd.CommandText = "UPDATE CSVファイルリスト SET 画像 = ? WHERE ファイル名 LIKE ?"
-                    SetParameters(dbcmd, MyFile.ToString, Path.GetFileName(MyFile) & "*")
+                    SetParameters(dbcmd, MyFile.ToString, Path.ChangeExtension(MyFile, "%"))
                     myRows = dbcmd.ExecuteNonQuery
                     If myRows <> 1 Then
                         MsgBox("DB更新に失敗しました。", , "エラー")

@@ -1,11 +1,9 @@
 ' Stand-in for the Access database engine behind System.Data.OleDb
 ' (Provider=Microsoft.ACE.OLEDB.12.0), which this machine lacks: the OleDb types and members the
 ' program calls. The SQL is handed on to SQLite through Mono.Data.Sqlite, and the Access SQL the
-' program sends runs as Access runs it: "DELETE * FROM", LIKE with Access's wildcards, and
-' ALTER TABLE ... ALTER COLUMN.
+' program sends runs as Access runs it: "DELETE * FROM" and ALTER TABLE ... ALTER COLUMN. LIKE
+' needs no change: through OLE DB, Access takes the same % and _ wildcards as SQLite.
 Imports System.Text.RegularExpressions
-Imports Microsoft.VisualBasic
-Imports Microsoft.VisualBasic.CompilerServices
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -15,10 +13,6 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
         Friend ReadOnly Sqlite As SqliteConnection
-
-        Shared Sub New()
-            SqliteFunction.RegisterFunction(GetType(AccessLike))
-        End Sub
 
         ''' <summary>
         ''' Data Source names a Windows path. Its backslashes become this system's separator, so
@@ -79,6 +73,12 @@ Namespace Global.System.Data.OleDb
             End Using
         End Function
 
+        Public Function ExecuteScalar() As Object
+            Using mCommand As SqliteCommand = ToSqlite()
+                Return mCommand.ExecuteScalar()
+            End Using
+        End Function
+
         ''' <summary>
         ''' The SQLite command for this one: Access's "DELETE * FROM" becomes "DELETE FROM", and the
         ''' values are bound to the ? placeholders in order.
@@ -124,20 +124,6 @@ Namespace Global.System.Data.OleDb
             Using mCommand As SqliteCommand = SelectCommand.ToSqlite(), mAdapter As New SqliteDataAdapter(mCommand)
                 Return mAdapter.Fill(dataTable)
             End Using
-        End Function
-    End Class
-
-    ''' <summary>
-    ''' SQLite's LIKE, replaced by Access's: * and ? wildcards, # for a digit, [ ] for a list, case
-    ''' ignored. SQLite calls like(pattern, value) for "value LIKE pattern".
-    ''' </summary>
-    <SqliteFunction(Name:="like", Arguments:=2, FuncType:=FunctionType.Scalar)>
-    Friend Class AccessLike
-        Inherits SqliteFunction
-
-        Public Overrides Function Invoke(ByVal args() As Object) As Object
-            Dim bLike As Boolean = LikeOperator.LikeString(Convert.ToString(args(1)), Convert.ToString(args(0)), CompareMethod.Text)
-            Return If(bLike, 1, 0)
         End Function
     End Class
 End Namespace

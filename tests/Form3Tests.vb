@@ -57,7 +57,7 @@ Public Class Form3Tests
             "チャンネル,周波数(MHz),LEVEL(dBuV),C/N(dB)" & vbCrLf & "5,1087.84,69.0,14.0",
             "No.,データ名,チャンネル" & vbCrLf & "1,D3,13",
             "メモ,LCV3" & vbCrLf & "UHF,13,60,30,0")
-        File.WriteAllText(Path.Combine(sFolder, "0.csv.jpg"), "")
+        File.WriteAllText(Path.Combine(sFolder, "0.jpg"), "")
         主画面.RadioButtonAll1頁.Checked = True
         読込(sFolder)
 
@@ -74,6 +74,8 @@ Public Class Form3Tests
                       "3.csv|N-SAT110|6|0||Time 12:10:00|2|2|66.0|12.0|0",
                       "4.csv|UHF|2|491.14||2024/01/01 13:00:00|16|16|59.5|31.0|0",
                       "4.csv|BS|4|1087.84||2024/01/01 13:00:00|5|5|69.0||"}, s読込)
+        ' The image beside a CSV file of the same name goes on that file's rows alone.
+        Assert.Equal({"0.jpg", "0.jpg", ""}, 測定データ().Rows.Cast(Of DataRow).Take(3).Select(Function(r) Path.GetFileName(r("画像").ToString)))
     End Sub
 
     <Fact>
