@@ -261,6 +261,7 @@ Public Class Form3
         dbcmd.Connection = Me.oConn
         fi = New FileInfo(MyFile)
         If fi.Length = 0 Then
+            sr.Close()
             Exit Sub
         End If
         ' A non-zero length guarantees at least one line, so this first ReadLine is not Nothing.
@@ -270,6 +271,7 @@ Public Class Form3
         If sLine.IndexOf(",") > 0 Then
             mArray = Split(sLine, ",")
         Else
+            sr.Close()
             Exit Sub
         End If
         If mArray(0) = "データ名" And mArray(1) = "画面ID" Then
