@@ -157,7 +157,8 @@ Public Class Form3
             Me.ProgressBar1.Visible = False
             Me.Label待機.Visible = False
 
-            If mDS.Rows.Count = 0 Then
+            dbcmd.CommandText = "SELECT COUNT(*) FROM 測定データ"
+            If dbcmd.ExecuteScalar = 0 Then
                 MsgBox("集計可能なデータがありませんでした。", , "集計結果")
                 Exit Sub
             End If
