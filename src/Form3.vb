@@ -641,8 +641,7 @@ Public Class Form3
     ''' </summary>
     Private Function DB精査() As Boolean
         Dim i1頁毎チャンネル数, i3頁毎チャンネル数, iCS頁毎チャンネル数 As Integer
-        Dim sSeleted As String
-        Dim sSeledted2 As String
+        Dim sSelected As String
         '1画面に表示するチャンネル数
         If RadioButton1頁.Checked = True Then
             i1頁毎チャンネル数 = 12
@@ -656,29 +655,28 @@ Public Class Form3
 
 
         If DBチャンネル数check("UHF") > i1頁毎チャンネル数 Then
-            sSeleted = "1"
+            sSelected = "1"
         Else
-            sSeleted = "0"
+            sSelected = "0"
         End If
         If DBチャンネル数check("BS") > i3頁毎チャンネル数 Then
-            sSeleted = sSeleted & "1"
+            sSelected = sSelected & "1"
         Else
-            sSeleted = sSeleted & "0"
+            sSelected = sSelected & "0"
         End If
         ' 110°CS and N-SAT110 share the third digit and the same picker; either one over the limit
         ' sets it.
         If DBチャンネル数check("110°CS") > iCS頁毎チャンネル数 Then
-            sSeleted = sSeleted & "1"
+            sSelected = sSelected & "1"
         Else
             If DBチャンネル数check("N-SAT110") > iCS頁毎チャンネル数 Then
-                sSeleted = sSeleted & "1"
+                sSelected = sSelected & "1"
             Else
-                sSeleted = sSeleted & "0"
+                sSelected = sSelected & "0"
             End If
         End If
 
-        sSeledted2 = sSeleted
-        Select Case sSeledted2
+        Select Case sSelected
             Case "100"
                 FormUHFch.ButtonNext.Text = "完了"
                 FormUHFch.ShowDialog()
@@ -778,7 +776,7 @@ L6:
         End Select
         ' Each unchecked box removes that channel's rows. チャンネル is compared as text, so only rows
         ' whose stored channel is exactly this string are removed.
-        If sSeleted(0) = "1" Then
+        If sSelected(0) = "1" Then
             With FormUHFch
                 If .CheckBox13.Checked = False Then
                     DBchDelete("バンド = 'UHF' AND チャンネル = '13'")
@@ -902,7 +900,7 @@ L6:
                 End If
             End With
         End If
-        If sSeleted(1) = "1" Then
+        If sSelected(1) = "1" Then
             With FormBSch
                 If .CheckBox1.Checked = False Then
                     DBchDelete("バンド = 'BS' AND チャンネル = '1'")
@@ -942,7 +940,7 @@ L6:
                 End If
             End With
         End If
-        If sSeleted(2) = "1" Then
+        If sSelected(2) = "1" Then
             With FormCSch
                 If .CheckBox2.Checked = False Then
                     'DBチャンネル削除この中に放り込んでおけば、向こうに作る必要なし
@@ -987,7 +985,7 @@ L6:
             End With
         End If
         ' The CS picker's boxes also apply to N-SAT110 rows, keyed on the same flag digit.
-        If sSeleted(2) = "1" Then
+        If sSelected(2) = "1" Then
             With FormCSch
                 If .CheckBox2.Checked = False Then
                     'DBチャンネル削除この中に放り込んでおけば、向こうに作る必要なし
