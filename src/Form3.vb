@@ -640,26 +640,26 @@ Public Class Form3
     ''' cancels on the first picker.
     ''' </summary>
     Private Function DB精査() As Boolean
-        Dim i1頁毎チャンネル数, i3頁毎チャンネル数, iCS頁毎チャンネル数 As Integer
+        Dim iUHF頁毎チャンネル数, iBS頁毎チャンネル数, iCS頁毎チャンネル数 As Integer
         Dim sSelected As String
         '1画面に表示するチャンネル数
         If RadioButton1頁.Checked = True Then
-            i1頁毎チャンネル数 = 12
-            i3頁毎チャンネル数 = 3
+            iUHF頁毎チャンネル数 = 12
+            iBS頁毎チャンネル数 = 3
             iCS頁毎チャンネル数 = 3
         ElseIf RadioButton3頁.Checked = True Then
-            i1頁毎チャンネル数 = 18
-            i3頁毎チャンネル数 = 18
+            iUHF頁毎チャンネル数 = 18
+            iBS頁毎チャンネル数 = 18
             iCS頁毎チャンネル数 = 18
         End If
 
 
-        If DBチャンネル数check("UHF") > i1頁毎チャンネル数 Then
+        If DBチャンネル数check("UHF") > iUHF頁毎チャンネル数 Then
             sSelected = "1"
         Else
             sSelected = "0"
         End If
-        If DBチャンネル数check("BS") > i3頁毎チャンネル数 Then
+        If DBチャンネル数check("BS") > iBS頁毎チャンネル数 Then
             sSelected = sSelected & "1"
         Else
             sSelected = sSelected & "0"
