@@ -55,28 +55,28 @@ Public Class Form3
         ' default start folder.
         Try
             Dim mDocXml As New Xml.XmlDocument
-            mDocXml.Load(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & _
+            mDocXml.Load(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & _
                                     "\telvato\レベルチェッカーのデータ集計設定.xml")
             Dim rootElem As Xml.XmlElement = mDocXml.DocumentElement
             Dim nodeOld As Xml.XmlNode = rootElem.SelectSingleNode("LoadDir")
             mFolder.RootFolder = Environment.SpecialFolder.Desktop
             mFolder.SelectedPath = nodeOld.InnerText
         Catch ex As Exception
-            If Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & "\telvato") = False Then
-                Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & "\telvato")
+            If Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato") = False Then
+                Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato")
             End If
             Dim xw As Xml.XmlWriter
-            xw = Xml.XmlWriter.Create(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & "\telvato\レベルチェッカーのデータ集計設定.xml")
+            xw = Xml.XmlWriter.Create(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato\レベルチェッカーのデータ集計設定.xml")
             xw.WriteStartDocument()
             xw.WriteWhitespace(Environment.NewLine)
             xw.WriteStartElement("settings")
             xw.WriteWhitespace(Environment.NewLine)
             xw.WriteStartElement("LoadDir")
-            xw.WriteValue(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & "\telvato\")
+            xw.WriteValue(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato\")
             xw.WriteEndElement()
             xw.WriteWhitespace(Environment.NewLine)
             xw.WriteStartElement("LoadDir測定場所")
-            xw.WriteValue(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & "\telvato\")
+            xw.WriteValue(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\telvato\")
             xw.WriteEndElement()
             xw.WriteWhitespace(Environment.NewLine)
             xw.WriteEndElement()
@@ -90,14 +90,14 @@ Public Class Form3
             mLoadDir = mFolder.SelectedPath
 
             Dim mDocXml As New Xml.XmlDocument
-            mDocXml.Load(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & _
+            mDocXml.Load(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & _
                                     "\telvato\レベルチェッカーのデータ集計設定.xml")
             Dim rootElem As Xml.XmlElement = mDocXml.DocumentElement
             Dim nodeOld As Xml.XmlNode = rootElem.SelectSingleNode("LoadDir")
             ' Saving the chosen folder makes the next run start there. The file exists at this
             ' point because the Catch above created it if needed.
             nodeOld.InnerText = System.IO.Path.GetFullPath(mLoadDir)
-            mDocXml.Save(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments).ToString & _
+            mDocXml.Save(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & _
                         "\telvato\レベルチェッカーのデータ集計設定.xml")
 
         Else
@@ -196,14 +196,13 @@ Public Class Form3
             Next
         End If
         'CSVファイルの検索
-        For Each mFullPath As String In Directory.GetFiles(MyFolder)
-            MyFile = mFullPath
+        For Each MyFile In Directory.GetFiles(MyFolder)
             If Path.GetExtension(MyFile).ToLower = ".csv" Then
                 ' The write time is bound as Date, so ORDER BY 更新日 sorts by time rather than as
                 ' text.
                 dbcmd.CommandText = "INSERT INTO CSVファイルリスト(ファイル名,更新日) VALUES(?,?)"
                 dbcmd.Parameters.Clear()
-                dbcmd.Parameters.AddWithValue("?", MyFile.ToString)
+                dbcmd.Parameters.AddWithValue("?", MyFile)
                 dbcmd.Parameters.Add("?", System.Data.OleDb.OleDbType.Date).Value = File.GetLastWriteTime(MyFile)
                 myRows = dbcmd.ExecuteNonQuery
                 ' A failed insert is reported, but the search goes on.
@@ -214,8 +213,7 @@ Public Class Form3
         Next
 
         '画像ファイルの検索
-        For Each mFullPath As String In Directory.GetFiles(MyFolder)
-            MyFile = mFullPath
+        For Each MyFile In Directory.GetFiles(MyFolder)
             If Path.GetExtension(MyFile).ToLower <> ".csv" Then
                 ' The image goes to the one CSV file of the same name in this folder. Through OLE DB,
                 ' LIKE takes the ANSI wildcard %.
@@ -224,7 +222,7 @@ Public Class Form3
                 myRows = dbcmd.ExecuteScalar
                 If myRows = 1 Then
                     dbcmd.CommandText = "UPDATE CSVファイルリスト SET 画像 = ? WHERE ファイル名 LIKE ?"
-                    SetParameters(dbcmd, MyFile.ToString, Path.ChangeExtension(MyFile, "%"))
+                    SetParameters(dbcmd, MyFile, Path.ChangeExtension(MyFile, "%"))
                     myRows = dbcmd.ExecuteNonQuery
                     If myRows <> 1 Then
                         MsgBox("DB更新に失敗しました。", , "エラー")
@@ -400,7 +398,7 @@ Public Class Form3
                             dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,MER,BER,画像) VALUES(?,?," & Getバンド(mArray(gyoバンド).Trim) & _
                                         ",0,'',?,?," & _
                                         Getチャンネル(mArray(gyoチャンネル).Trim) & ",?,?,?,?)"
-                            SetParameters(dbcmd, MyFile.ToString, mArray(gyoバンド).Trim, s測定時刻, _
+                            SetParameters(dbcmd, MyFile, mArray(gyoバンド).Trim, s測定時刻, _
                                         mArray(gyoチャンネル).Trim, _
                                         mArray(gyoレベル).Trim, _
                                         mArray(gyoMER).Trim, _
@@ -421,7 +419,7 @@ Public Class Form3
                             ' reading.
                             dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,MER,BER,画像) VALUES(?,?," & _
                                         Getバンド(sBand) & ",?,?,?,?," & Getチャンネル(sCh) & ",?,?,?,?)"
-                            SetParameters(dbcmd, MyFile.ToString, sBand, s周波数, s放送局, _
+                            SetParameters(dbcmd, MyFile, sBand, s周波数, s放送局, _
                                         s測定時刻, sCh, _
                                         mArray(gyoレベル).Trim, _
                                         mArray(gyoMER).Trim, _
@@ -444,7 +442,7 @@ Public Class Form3
                         dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,MER,BER,画像) VALUES(?,?," & _
                                     Getバンド(mArray(gyoバンド).Trim) & ",?,?,?,?," & _
                                     Getチャンネル(mArray(gyoチャンネル).Trim) & ",?,?,?,?)"
-                        SetParameters(dbcmd, MyFile.ToString, mArray(gyoバンド).Trim, mArray(gyo周波数), _
+                        SetParameters(dbcmd, MyFile, mArray(gyoバンド).Trim, mArray(gyo周波数), _
                                     mArray(gyo放送局), mArray(gyo測定時刻), _
                                     mArray(gyoチャンネル).Trim, _
                                     mArray(gyoレベル).Trim, _
@@ -466,7 +464,7 @@ Public Class Form3
                             dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,MER,BER,画像) VALUES(?,?," & _
                                         Getバンド(mArray(gyoバンド).Trim) & ",0,'',?,?," & _
                                         Getチャンネル(mArray(gyoチャンネル).Trim) & ",?,?,?,?)"
-                            SetParameters(dbcmd, MyFile.ToString, mArray(gyoバンド).Trim, _
+                            SetParameters(dbcmd, MyFile, mArray(gyoバンド).Trim, _
                                         mArray(gyo測定時刻).Trim & " " & mArray(gyo測定時刻 + 1).Trim, mArray(gyoチャンネル).Trim, _
                                         mArray(gyoレベル).Trim, _
                                         mArray(gyoMER).Trim, _
@@ -523,7 +521,7 @@ Public Class Form3
                                 dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,MER,BER,画像) VALUES(?,?," & _
                                             Getバンド(sBand.Trim) & ",?,'',?,?," & _
                                             Getチャンネル(mArray(gyoチャンネル).Trim) & ",?,?,?,?)"
-                                SetParameters(dbcmd, MyFile.ToString, sBand, mArray(gyo周波数), _
+                                SetParameters(dbcmd, MyFile, sBand, mArray(gyo周波数), _
                                             s測定時刻, _
                                             mArray(gyoチャンネル).Trim, _
                                             mArray(gyoレベル).Trim, _
@@ -534,7 +532,7 @@ Public Class Form3
                                 dbcmd.CommandText = "INSERT INTO 測定データ(ファイル名,バンド,バンドsort,周波数,放送局名,測定時刻,チャンネル,チャンネルsort,レベル,画像) VALUES(?,?," & _
                                             Getバンド(sBand.Trim) & ",?,'',?,?," & _
                                             Getチャンネル(mArray(gyoチャンネル).Trim) & ",?,?)"
-                                SetParameters(dbcmd, MyFile.ToString, sBand, mArray(gyo周波数), _
+                                SetParameters(dbcmd, MyFile, sBand, mArray(gyo周波数), _
                                             s測定時刻, _
                                             mArray(gyoチャンネル).Trim, _
                                             mArray(gyoレベル).Trim, _
