@@ -587,21 +587,20 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' The String ByRef parameters receive Integer variables. With Option Strict off, VB converts
-    ''' the values in and back out, so callers get column indices, or -1 for a missing header. A
-    ''' file without MER(dB) falls back to C/N(dB) for the MER column.
+    ''' Callers get column indices, or -1 for a missing header. A file without MER(dB) falls back
+    ''' to C/N(dB) for the MER column.
     ''' </summary>
-    Private Sub LCT5_SetCol(sdata() As String, ByRef sチャンネル As String, ByRef s周波数 As String, _
-                       ByRef sレベル As String, ByRef sMER As String, ByRef sBER As String)
+    Private Sub LCT5_SetCol(sdata() As String, ByRef gyoチャンネル As Integer, ByRef gyo周波数 As Integer, _
+                       ByRef gyoレベル As Integer, ByRef gyoMER As Integer, ByRef gyoBER As Integer)
 
-        sチャンネル = GetCol(sdata, "チャンネル")
-        s周波数 = GetCol(sdata, "周波数(MHz)")
-        sレベル = GetCol(sdata, "LEVEL(dBuV)")
-        sMER = GetCol(sdata, "MER(dB)")
-        If sMER < 0 Then
-            sMER = GetCol(sdata, "C/N(dB)")
+        gyoチャンネル = GetCol(sdata, "チャンネル")
+        gyo周波数 = GetCol(sdata, "周波数(MHz)")
+        gyoレベル = GetCol(sdata, "LEVEL(dBuV)")
+        gyoMER = GetCol(sdata, "MER(dB)")
+        If gyoMER < 0 Then
+            gyoMER = GetCol(sdata, "C/N(dB)")
         End If
-        sBER = GetCol(sdata, "BER")
+        gyoBER = GetCol(sdata, "BER")
     End Sub
 
     ''' <summary>
