@@ -238,8 +238,8 @@ Public Class FormUHFch
         For iCount = 0 To 39
             If CheckBoxArray(iCount).Checked = True Then iChCount = iChCount + 1
             ' Every box is re-enabled on each pass so that dropping back below the limit frees
-            ' them. For example, unchecking one of 12 leaves 11 < 12, and the block at 855 is
-            ' skipped.
+            ' them. For example, unchecking one of 12 leaves 11 < 12, and the disabling block
+            ' below is skipped.
             CheckBoxArray(iCount).Enabled = True
         Next
         ' Setting Checked below raises CheckedChanged, and each handler calls チェック again.
@@ -254,9 +254,9 @@ Public Class FormUHFch
             Next
             iChCount = 0
         End If
-        ' This reattaches what 846 detached, leaving one subscription per box as the Handles
-        ' clauses set it. Calling CheckedChanged有効 without a prior CheckedChanged無効 would attach a
-        ' second copy and run チェック twice per click.
+        ' This reattaches what CheckedChanged無効 detached, leaving one subscription per box as the
+        ' Handles clauses set it. Calling CheckedChanged有効 without a prior CheckedChanged無効 would
+        ' attach a second copy and run チェック twice per click.
         CheckedChanged有効()
 
         ' At the limit only the checked boxes stay usable. With iChMAX 12 and 12 checked, the
@@ -343,7 +343,7 @@ Public Class FormUHFch
         Close()
        
     End Sub
-#Region "CheckeChangedの有効無効"
+#Region "CheckedChangedの有効無効"
     ''' <summary>
     ''' Detaches the CheckedChanged handler of all 40 boxes. Each call must be paired with exactly
     ''' one CheckedChanged有効 call.
