@@ -128,9 +128,9 @@ Public Class Form3
         If Me.RadioButtonファイル名.Checked = True Then
             dbcmd.CommandText = "SELECT * FROM CSVファイルリスト ORDER BY ファイル名"
         End If
-        Using OleDb As New System.Data.OleDb.OleDbDataAdapter
-            OleDb.SelectCommand = dbcmd
-            OleDb.Fill(mDS)
+        Using dbApt As New System.Data.OleDb.OleDbDataAdapter
+            dbApt.SelectCommand = dbcmd
+            dbApt.Fill(mDS)
         End Using
         If mDS.Rows.Count = 0 Then
             MsgBox("CSVファイルが見つかりませんでした。", , "ファイルサーチ結果")
